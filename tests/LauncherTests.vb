@@ -64,7 +64,8 @@ Public Class LauncherTests
 
     <Fact>
     Public Sub Run_SetsTheFollowerIDAndStartsDigiDVR()
-        Dim folder As String = NewFolder()
+        ' A space in the path, which DigiDVR must still get as one argument.
+        Dim folder As String = IO.Directory.CreateDirectory(IO.Path.Combine(NewFolder(), "My Project")).FullName
         Dim project As String = IO.Path.Combine(folder, "Project.xml")
         IO.File.WriteAllLines(project, {"<Project>", "    <ModemTypeID>3</ModemTypeID>", "  <Name>A</Name>", "</Project>"})
         IO.File.Delete(digiDVRLog)

@@ -90,10 +90,11 @@ Continua:
 
         If OpenFileDialog1.ShowDialog() = System.Windows.Forms.DialogResult.OK Then
             Try
-                ' The path is stored before loading, so it stays in LBL even if the image fails to
-                ' load.
+                ' LBL keeps its old path if the file is not a readable image.
                 LBL.Logo = OpenFileDialog1.FileName
+                Dim old As Image = PictureBox1.Image
                 PictureBox1.Image = Image.FromFile(LBL.Logo)
+                If old IsNot Nothing Then old.Dispose()
                 RadioButton3.Checked = True
             Catch exc As Exception
                 MessageBox.Show("Cannot read file from disk. " + exc.Message)

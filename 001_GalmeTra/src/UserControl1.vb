@@ -202,6 +202,8 @@ Public Class UserControl1
             End With
         Catch ex As Exception
         End Try
+        pMyForecolor.Dispose()
+        bMyForecolor.Dispose()
     End Sub
 
     Public Overrides Property ForeColor As Color
@@ -329,10 +331,12 @@ Public Class UserControl1
     Public Property Logo As String
         Set(value As String)
             ' For a missing file only the image is cleared. _logo and Instrument keep their
-            ' previous values.
+            ' previous values, as they do when the file is not a readable image.
             If System.IO.File.Exists(value) Then
+                Dim img As Image = Image.FromFile(value)
+                If imgLogo IsNot Nothing Then imgLogo.Dispose()
+                imgLogo = img
                 _logo = value
-                imgLogo = Image.FromFile(_logo)
                 Dim f = System.IO.Path.GetFileNameWithoutExtension(value)
                 ' The instrument is chosen by a case-sensitive file-name prefix.
                 If f.StartsWith("compass") Then
@@ -343,6 +347,7 @@ Public Class UserControl1
                     Instrument = 0
                 End If
             Else
+                If imgLogo IsNot Nothing Then imgLogo.Dispose()
                 imgLogo = Nothing
             End If
         End Set

@@ -27,22 +27,22 @@ Public Class Form1
             ' nudID is limited to 1 through 9, so this is always a single digit.
             Dim myID As String = nudID.Value.ToString
 
-            Dim stream1 As New StreamReader(projectfile)
-            Dim stream2 As New StreamWriter(tfile)
-            While stream1.Peek >= 0
-                Dim ln As String = stream1.ReadLine
-                ' The whole line is replaced with two-space indent, so any other markup sharing
-                ' that line is dropped.
-                If ln.Contains("<ModemTypeID>") Then
-                    ln = "  <ModemTypeID>" + myID + "</ModemTypeID>"
-                End If
-                Console.WriteLine(ln)
-                stream2.WriteLine(ln)
-            End While
-            ' Both streams must be closed before the copy, so the writer is flushed and the
-            ' project file is no longer held open.
-            stream1.Close()
-            stream2.Close()
+            Using stream1 As New StreamReader(projectfile), stream2 As New StreamWriter(tfile)
+                While stream1.Peek >= 0
+                    Dim ln As String = stream1.ReadLine
+                    ' The whole line is replaced with two-space indent, so any other markup sharing
+                    ' that line is dropped.
+                    If ln.Contains("<ModemTypeID>") Then
+                        ln = "  <ModemTypeID>" + myID + "</ModemTypeID>"
+                    End If
+                    Console.WriteLine(ln)
+                    stream2.WriteLine(ln)
+                End While
+                ' Both streams must be closed before the copy, so the writer is flushed and the
+                ' project file is no longer held open.
+                stream1.Close()
+                stream2.Close()
+            End Using
             FileIO.FileSystem.CopyFile(tfile, projectfile, True)
             FileIO.FileSystem.DeleteFile(tfile)
 
@@ -53,7 +53,8 @@ Public Class Form1
             Dim prn As New ProcessStartInfo
             prn.FileName = Path.Combine(Application.StartupPath, "DigiDVR.exe") ' look in the same directory as this launcher program
             If File.Exists(prn.FileName) Then
-                prn.Arguments = projectfile
+                ' Quoted, so a path with spaces reaches DigiDVR as one argument.
+                prn.Arguments = """" + projectfile + """"
                 Process.Start(prn)
             Else
                 MessageBox.Show("DigiDVR executable not found. Make sure the launcher and executable are in the same folder.")
