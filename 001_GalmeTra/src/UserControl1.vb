@@ -128,9 +128,7 @@ Public Class UserControl1
                                 ' fixed depths. With start -60 this gives -80, and lines fall at y
                                 ' = -20, 20, 60, 100, 140, 180.
                                 Dim offset As Single = Math.Floor(start / (10 * int_factor)) * (10 * int_factor)
-                                Dim start2 As Single = start + h
-                                Dim step1 As Single = int_factor * 10
-                                For y As Single = offset To start2 Step step1
+                                For y As Single = offset To start + h Step 10 * int_factor
                                     .DrawLine(PenGray, 0.0F, y - start, w, y - start)
                                 Next
                                 Dim x As Single = 0.0F
@@ -395,8 +393,8 @@ Public Class UserControl1
             Dim c As Control
             c = CType(sender, Control)
             ' Snaps to the grid. Example: X=47 with step 20 gives 40.
-            Dim mgridX As Integer = e.X - e.X Mod _gridStep
-            Dim mgridY As Integer = e.Y - e.Y Mod _gridStep
+            Dim mgridX As Integer = e.X - e.X Mod GridStep
+            Dim mgridY As Integer = e.Y - e.Y Mod GridStep
             ' mEdge is only re-evaluated while the button is up, so a drag keeps its mode after
             ' the cursor leaves the grip.
             If mMouseDown And (Not (mEdge = EdgeEnum.None)) Then
@@ -405,11 +403,11 @@ Public Class UserControl1
                 c.SuspendLayout()
                 Select Case mEdge
                     Case EdgeEnum.Resizing
-                        ' This reduces to the snapped mouse position, with a minimum of one grid
+                        ' The size becomes the snapped mouse position, with a minimum of one grid
                         ' step.
-                        c.SetBounds(c.Left, c.Top, c.Width - (c.Width - mgridX), c.Height - (c.Height - mgridY))
-                        If c.Height < _gridStep Then c.Height = _gridStep
-                        If c.Width < _gridStep Then c.Width = _gridStep
+                        c.SetBounds(c.Left, c.Top, mgridX, mgridY)
+                        If c.Height < GridStep Then c.Height = GridStep
+                        If c.Width < GridStep Then c.Width = GridStep
 
                     Case EdgeEnum.Moving
                         ' Moves by the snapped pointer offset from the top-left grip, in whole
@@ -418,10 +416,10 @@ Public Class UserControl1
                 End Select
                 c.ResumeLayout()
             Else
-                If (e.X < mgrip And e.Y < mgrip) = True Then
+                If e.X < mgrip And e.Y < mgrip Then
                     c.Cursor = System.Windows.Forms.Cursors.SizeAll
                     mEdge = EdgeEnum.Moving
-                ElseIf (e.X > c.Width - mgrip And e.Y > c.Height - mgrip) = True Then
+                ElseIf e.X > c.Width - mgrip And e.Y > c.Height - mgrip Then
                     c.Cursor = System.Windows.Forms.Cursors.SizeNWSE
                     mEdge = EdgeEnum.Resizing
                 Else
