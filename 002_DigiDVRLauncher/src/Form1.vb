@@ -27,21 +27,21 @@ Public Class Form1
             ' nudID is limited to 1 through 9, so this is always a single digit.
             Dim myID As String = nudID.Value.ToString
 
-            Using stream1 As New StreamReader(projectfile), stream2 As New StreamWriter(tfile)
-                While stream1.Peek >= 0
-                    Dim ln As String = stream1.ReadLine
+            Using reader As New StreamReader(projectfile), writer As New StreamWriter(tfile)
+                While reader.Peek >= 0
+                    Dim ln As String = reader.ReadLine
                     ' The whole line is replaced with two-space indent, so any other markup sharing
                     ' that line is dropped.
                     If ln.Contains("<ModemTypeID>") Then
                         ln = "  <ModemTypeID>" + myID + "</ModemTypeID>"
                     End If
                     Console.WriteLine(ln)
-                    stream2.WriteLine(ln)
+                    writer.WriteLine(ln)
                 End While
                 ' Both streams must be closed before the copy, so the writer is flushed and the
                 ' project file is no longer held open.
-                stream1.Close()
-                stream2.Close()
+                reader.Close()
+                writer.Close()
             End Using
             FileIO.FileSystem.CopyFile(tfile, projectfile, True)
             FileIO.FileSystem.DeleteFile(tfile)
